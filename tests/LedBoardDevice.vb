@@ -15,11 +15,11 @@ Public Class LedBoardDevice
     End Sub
 
     ''' <summary>
-    ''' Waits at most ten seconds for vCount lines, pumping the form's messages meanwhile, and
-    ''' returns the lines received by then in sorted order.
+    ''' Waits at most vSeconds for vCount lines, pumping the form's messages meanwhile, and
+    ''' returns all lines received by then in sorted order.
     ''' </summary>
-    Public Function WaitFrames(ByVal vCount As Integer) As List(Of String)
-        Dim deadline As Date = Now.AddSeconds(10)
+    Public Function WaitFrames(ByVal vCount As Integer, Optional ByVal vSeconds As Integer = 10) As List(Of String)
+        Dim deadline As Date = Now.AddSeconds(vSeconds)
         Do
             Application.DoEvents()
             SyncLock dLines
