@@ -37,8 +37,8 @@ Public Class clsLamp
 
     ''' <summary>
     ''' Passed through CByte when a frame is built, so it must parse to 0 to 255; "&amp;H32" and
-    ''' "50" give the same byte. A value that does not parse throws after the connection is opened,
-    ''' before LED_destroy runs.
+    ''' "50" give the same byte. A value that does not parse throws after the connection is opened;
+    ''' LED_destroy still closes it before the exception reaches the caller.
     ''' </summary>
     Private m_strLEDColor As String = ""
 
@@ -480,22 +480,25 @@ Public Class clsLamp
         ' When the connection fails or strIP is empty, nothing is sent and no error is raised.
         If LEDBoard_Init(strIP) = True Then
 
-            '문자열 저장
-            Dim outbytes(3) As Byte
+            Try
+                '문자열 저장
+                Dim outbytes(3) As Byte
 
-            ' Frame: command byte 76 (ASCII "L"), colour byte, CR, LF. Example: StrColor "&H32"
-            ' gives 76, 50, 13, 10. This overload always sends the "L" command and ignores
-            ' CameraIP and LampNo.
-            outbytes(0) = CByte(Asc(Chr(76)))
-            outbytes(1) = CByte(StrColor)
-            outbytes(2) = CByte(Asc(Chr(13)))
-            outbytes(3) = CByte(Asc(Chr(10)))
+                ' Frame: command byte 76 (ASCII "L"), colour byte, CR, LF. Example: StrColor "&H32"
+                ' gives 76, 50, 13, 10. This overload always sends the "L" command and ignores
+                ' CameraIP and LampNo.
+                outbytes(0) = CByte(Asc(Chr(76)))
+                outbytes(1) = CByte(StrColor)
+                outbytes(2) = CByte(Asc(Chr(13)))
+                outbytes(3) = CByte(Asc(Chr(10)))
 
 
-            ' 전송
-            m_clientString.LedSend(outbytes)
+                ' 전송
+                m_clientString.LedSend(outbytes)
 
-            LED_destroy()
+            Finally
+                LED_destroy()
+            End Try
 
         End If
 
@@ -513,96 +516,99 @@ Public Class clsLamp
 
             ' LampNo must match "1" to "4" or "ALL" exactly. Any other value, including "0",
             ' leaves outbytes as four zero bytes, and that frame is still sent.
-            Select Case m_strLampNo
+            Try
+                Select Case m_strLampNo
 
-                Case "1"
+                    Case "1"
 
-                    outbytes(0) = CByte(Asc(Chr(76)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(0) = CByte(Asc(Chr(76)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
-                Case "2"
-
-
-                    outbytes(0) = CByte(Asc(Chr(82)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                Case "3"
+                    Case "2"
 
 
-                    outbytes(0) = CByte(Asc(Chr(88)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(0) = CByte(Asc(Chr(82)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
-                Case "4"
-
-                    outbytes(0) = CByte(Asc(Chr(89)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                ' "ALL" sends four frames, each on its own connection, in the order L, R, X, Y.
-                ' The fourth frame is only built here and goes out through the common send after
-                ' End Select, so adding a send at the end of this case would send it twice.
-                Case "ALL"
-
-                    outbytes(0) = CByte(Asc(Chr(76)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                    'GR조명 색상설정 및 전송
-                    m_clientString.LedSend(outbytes)
-
-                    LED_destroy()
-
-                    ' The result of these reconnects is not checked. Only the first connection
-                    ' decides whether the sequence runs, and each later frame goes to the newly
-                    ' created client whether or not it connected.
-                    LEDBoard_Init(m_strCameraIP)
-
-                    outbytes(0) = CByte(Asc(Chr(82)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                    'G조명 색상설정 및 전송
-                    m_clientString.LedSend(outbytes)
-
-                    LED_destroy()
-
-                    LEDBoard_Init(m_strCameraIP)
-
-                    outbytes(0) = CByte(Asc(Chr(88)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                    'R조명 색상설정 및 전송
-                    m_clientString.LedSend(outbytes)
-
-                    LED_destroy()
-
-                    LEDBoard_Init(m_strCameraIP)
-
-                    outbytes(0) = CByte(Asc(Chr(89)))
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-                    'W조명 색상설정 및 전송
+                    Case "3"
 
 
-            End Select
+                        outbytes(0) = CByte(Asc(Chr(88)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
-            '조명색상설정 값 전송
-            m_clientString.LedSend(outbytes)
+                    Case "4"
 
-            LED_destroy()
+                        outbytes(0) = CByte(Asc(Chr(89)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
+
+                    ' "ALL" sends four frames, each on its own connection, in the order L, R, X, Y.
+                    ' The fourth frame is only built here and goes out through the common send after
+                    ' End Select, so adding a send at the end of this case would send it twice.
+                    Case "ALL"
+
+                        outbytes(0) = CByte(Asc(Chr(76)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
+
+                        'GR조명 색상설정 및 전송
+                        m_clientString.LedSend(outbytes)
+
+                        LED_destroy()
+
+                        ' The result of these reconnects is not checked. Only the first connection
+                        ' decides whether the sequence runs, and each later frame goes to the newly
+                        ' created client whether or not it connected.
+                        LEDBoard_Init(m_strCameraIP)
+
+                        outbytes(0) = CByte(Asc(Chr(82)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
+
+                        'G조명 색상설정 및 전송
+                        m_clientString.LedSend(outbytes)
+
+                        LED_destroy()
+
+                        LEDBoard_Init(m_strCameraIP)
+
+                        outbytes(0) = CByte(Asc(Chr(88)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
+
+                        'R조명 색상설정 및 전송
+                        m_clientString.LedSend(outbytes)
+
+                        LED_destroy()
+
+                        LEDBoard_Init(m_strCameraIP)
+
+                        outbytes(0) = CByte(Asc(Chr(89)))
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
+
+                        'W조명 색상설정 및 전송
+
+
+                End Select
+
+                '조명색상설정 값 전송
+                m_clientString.LedSend(outbytes)
+
+            Finally
+                LED_destroy()
+            End Try
 
         End If
 
@@ -621,16 +627,19 @@ Public Class clsLamp
 
         If LEDBoard_Init(m_strCameraIP) = True Then
 
-            outbytes(0) = CByte(Asc(Chr(70)))
-            outbytes(1) = CByte(m_strFireLEDColor1)
-            outbytes(2) = CByte(m_strFireLEDColor2)
-            outbytes(3) = CByte(Asc(Chr(13)))
-            outbytes(4) = CByte(Asc(Chr(10)))
+            Try
+                outbytes(0) = CByte(Asc(Chr(70)))
+                outbytes(1) = CByte(m_strFireLEDColor1)
+                outbytes(2) = CByte(m_strFireLEDColor2)
+                outbytes(3) = CByte(Asc(Chr(13)))
+                outbytes(4) = CByte(Asc(Chr(10)))
 
-            'G조명 색상설정 및 전송
-            m_clientString.LedSend(outbytes)
+                'G조명 색상설정 및 전송
+                m_clientString.LedSend(outbytes)
 
-            LED_destroy()
+            Finally
+                LED_destroy()
+            End Try
 
         Else
 
@@ -1054,32 +1063,35 @@ Public Class clsLamp
 
         If LEDBoard_Init(m_strCameraIP) = True Then
 
-            Select Case m_strLampNo
+            Try
+                Select Case m_strLampNo
 
-                Case "0", "1"
-
-
-                    ' The literal 76 is the same byte as CByte(Asc(Chr(76))) used elsewhere.
-                    outbytes(0) = 76
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
+                    Case "0", "1"
 
 
-                Case "2"
+                        ' The literal 76 is the same byte as CByte(Asc(Chr(76))) used elsewhere.
+                        outbytes(0) = 76
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
 
-                    outbytes(0) = 82
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
+                    Case "2"
 
-            End Select
 
-            'GR조명 색상설정 및 전송
-            m_clientString.LedSend(outbytes)
+                        outbytes(0) = 82
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
-            LED_destroy()
+                End Select
+
+                'GR조명 색상설정 및 전송
+                m_clientString.LedSend(outbytes)
+
+            Finally
+                LED_destroy()
+            End Try
 
         End If
 
@@ -1087,32 +1099,35 @@ Public Class clsLamp
         ' connection attempt.
         If LEDBoard_Init(m_strCameraIP) = True Then
 
-            Select Case m_strLampNo
+            Try
+                Select Case m_strLampNo
 
-                Case "0", "1"
+                    Case "0", "1"
 
-                    ' The buffer is reused from the first frame; every byte is rewritten for "0",
-                    ' "1" and "2".
-                    outbytes(0) = 82
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
-
-
-                Case "2"
+                        ' The buffer is reused from the first frame; every byte is rewritten for "0",
+                        ' "1" and "2".
+                        outbytes(0) = 82
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
 
-                    outbytes(0) = 82
-                    outbytes(1) = CByte(m_strLEDColor)
-                    outbytes(2) = CByte(Asc(Chr(13)))
-                    outbytes(3) = CByte(Asc(Chr(10)))
+                    Case "2"
 
-            End Select
 
-            'GR조명 색상설정 및 전송
-            m_clientString.LedSend(outbytes)
+                        outbytes(0) = 82
+                        outbytes(1) = CByte(m_strLEDColor)
+                        outbytes(2) = CByte(Asc(Chr(13)))
+                        outbytes(3) = CByte(Asc(Chr(10)))
 
-            LED_destroy()
+                End Select
+
+                'GR조명 색상설정 및 전송
+                m_clientString.LedSend(outbytes)
+
+            Finally
+                LED_destroy()
+            End Try
 
         End If
 

@@ -60,6 +60,17 @@ Public Class LampTests
         Assert.Empty(dDevice.WaitFrames(1, 2))
     End Sub
 
+    <Fact>
+    Public Sub ColourThatIsNotAByteThrowsAndStillClosesTheConnection()
+        dLamp.LampNo = "1"
+        Assert.Throws(Of InvalidCastException)(Sub() dLamp.LightON())
+        Assert.Throws(Of InvalidCastException)(Sub() dLamp.LightON("127.0.0.2", ""))
+        Assert.Throws(Of InvalidCastException)(Sub() dLamp.LightONAll())
+        Assert.Throws(Of InvalidCastException)(Sub() dLamp.LightFire())
+
+        Assert.Equal(New String() {"127.0.0.1 ", "127.0.0.1 ", "127.0.0.1 ", "127.0.0.2 "}, dDevice.WaitFrames(4))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         dDevice.Dispose()
     End Sub
