@@ -564,9 +564,8 @@ Public Class clsLamp
 
                         LED_destroy()
 
-                        ' The result of these reconnects is not checked. Only the first connection
-                        ' decides whether the sequence runs, and each later frame goes to the newly
-                        ' created client whether or not it connected.
+                        ' Each reconnect rewrites m_bLEDConn, and its frame is sent only if it
+                        ' connected. A failed reconnect skips that lamp; the next lamp reconnects.
                         LEDBoard_Init(m_strCameraIP)
 
                         outbytes(0) = CByte(Asc(Chr(82)))
@@ -575,7 +574,7 @@ Public Class clsLamp
                         outbytes(3) = CByte(Asc(Chr(10)))
 
                         'G조명 색상설정 및 전송
-                        m_clientString.LedSend(outbytes)
+                        If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                         LED_destroy()
 
@@ -587,7 +586,7 @@ Public Class clsLamp
                         outbytes(3) = CByte(Asc(Chr(10)))
 
                         'R조명 색상설정 및 전송
-                        m_clientString.LedSend(outbytes)
+                        If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                         LED_destroy()
 
@@ -604,7 +603,7 @@ Public Class clsLamp
                 End Select
 
                 '조명색상설정 값 전송
-                m_clientString.LedSend(outbytes)
+                If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
             Finally
                 LED_destroy()
@@ -726,7 +725,7 @@ Public Class clsLamp
                     outbytes(5) = CByte(Asc(Chr(10)))
 
                     '색상설정 값 전송
-                    m_clientString.LedSend(outbytes)
+                    If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                     LED_destroy()
 
@@ -740,7 +739,7 @@ Public Class clsLamp
                     outbytes(5) = CByte(Asc(Chr(10)))
 
                     '색상설정 값 전송
-                    m_clientString.LedSend(outbytes)
+                    If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                     LED_destroy()
 
@@ -756,7 +755,7 @@ Public Class clsLamp
             End Select
 
             '색상설정 값 전송
-            m_clientString.LedSend(outbytes)
+            If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
             LED_destroy()
 
@@ -941,7 +940,7 @@ Public Class clsLamp
                     outbytes(21) = CByte(Asc(Chr(10)))
 
                     '색상설정 값 전송
-                    m_clientString.LedSend(outbytes)
+                    If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                     LED_destroy()
 
@@ -971,7 +970,7 @@ Public Class clsLamp
                     outbytes(21) = CByte(Asc(Chr(10)))
 
                     '색상설정 값 전송
-                    m_clientString.LedSend(outbytes)
+                    If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
                     LED_destroy()
 
@@ -1003,7 +1002,7 @@ Public Class clsLamp
             End Select
 
             '색상설정 값 전송
-            m_clientString.LedSend(outbytes)
+            If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
 
             LED_destroy()
 

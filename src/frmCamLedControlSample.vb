@@ -819,7 +819,7 @@ Public Class frmCamLedControlSample
             byteData(1) = &H31
             byteData(2) = &HD  '\r
             byteData(3) = &HA  '\n
-            m_clientString2.LedSend(byteData)
+            If bOn = True Then m_clientString2.LedSend(byteData)
             LED_destroy2()
 
             ' The 10 ms pause between cycles also blocks the UI, adding at least about 1 s to the
