@@ -487,10 +487,10 @@ Public Class clsLamp
                 ' Frame: command byte 76 (ASCII "L"), colour byte, CR, LF. Example: StrColor "&H32"
                 ' gives 76, 50, 13, 10. This overload always sends the "L" command and ignores
                 ' CameraIP and LampNo.
-                outbytes(0) = CByte(Asc(Chr(76)))
+                outbytes(0) = 76
                 outbytes(1) = CByte(StrColor)
-                outbytes(2) = CByte(Asc(Chr(13)))
-                outbytes(3) = CByte(Asc(Chr(10)))
+                outbytes(2) = 13
+                outbytes(3) = 10
 
 
                 ' 전송
@@ -521,43 +521,43 @@ Public Class clsLamp
 
                     Case "1"
 
-                        outbytes(0) = CByte(Asc(Chr(76)))
+                        outbytes(0) = 76
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                     Case "2"
 
 
-                        outbytes(0) = CByte(Asc(Chr(82)))
+                        outbytes(0) = 82
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                     Case "3"
 
 
-                        outbytes(0) = CByte(Asc(Chr(88)))
+                        outbytes(0) = 88
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                     Case "4"
 
-                        outbytes(0) = CByte(Asc(Chr(89)))
+                        outbytes(0) = 89
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                     ' "ALL" sends four frames, each on its own connection, in the order L, R, X, Y.
                     ' The fourth frame is only built here and goes out through the common send after
                     ' End Select, so adding a send at the end of this case would send it twice.
                     Case "ALL"
 
-                        outbytes(0) = CByte(Asc(Chr(76)))
+                        outbytes(0) = 76
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                         'GR조명 색상설정 및 전송
                         m_clientString.LedSend(outbytes)
@@ -568,10 +568,10 @@ Public Class clsLamp
                         ' connected. A failed reconnect skips that lamp; the next lamp reconnects.
                         LEDBoard_Init(m_strCameraIP)
 
-                        outbytes(0) = CByte(Asc(Chr(82)))
+                        outbytes(0) = 82
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                         'G조명 색상설정 및 전송
                         If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -580,10 +580,10 @@ Public Class clsLamp
 
                         LEDBoard_Init(m_strCameraIP)
 
-                        outbytes(0) = CByte(Asc(Chr(88)))
+                        outbytes(0) = 88
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                         'R조명 색상설정 및 전송
                         If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -592,10 +592,10 @@ Public Class clsLamp
 
                         LEDBoard_Init(m_strCameraIP)
 
-                        outbytes(0) = CByte(Asc(Chr(89)))
+                        outbytes(0) = 89
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                         'W조명 색상설정 및 전송
 
@@ -627,11 +627,11 @@ Public Class clsLamp
         If LEDBoard_Init(m_strCameraIP) = True Then
 
             Try
-                outbytes(0) = CByte(Asc(Chr(70)))
+                outbytes(0) = 70
                 outbytes(1) = CByte(m_strFireLEDColor1)
                 outbytes(2) = CByte(m_strFireLEDColor2)
-                outbytes(3) = CByte(Asc(Chr(13)))
-                outbytes(4) = CByte(Asc(Chr(10)))
+                outbytes(3) = 13
+                outbytes(4) = 10
 
                 'G조명 색상설정 및 전송
                 m_clientString.LedSend(outbytes)
@@ -663,52 +663,52 @@ Public Class clsLamp
 
                 Case "1"
 
-                    outbytes(0) = Convert.ToByte(Chr(65))
+                    outbytes(0) = 65
                     ' Every lamp takes level set 1. Set 2 is only sent by the preset and fire
                     ' frames, and sets 3 to 6 only by UserColorMemory.
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                 Case "2"
 
-                    outbytes(0) = Convert.ToByte(Chr(66))
+                    outbytes(0) = 66
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                 Case "3"
 
-                    outbytes(0) = Convert.ToByte(Chr(71))
+                    outbytes(0) = 71
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                 Case "4"
 
-                    outbytes(0) = Convert.ToByte(Chr(72))
+                    outbytes(0) = 72
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                 ' This follows the same pattern as LightON: A, B, G, H on four connections, with
                 ' the last frame sent after End Select.
                 Case "ALL"
 
-                    outbytes(0) = Convert.ToByte(Chr(65))
+                    outbytes(0) = 65
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                     '색상설정 값 전송
                     m_clientString.LedSend(outbytes)
@@ -717,12 +717,12 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(66))
+                    outbytes(0) = 66
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                     '색상설정 값 전송
                     If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -731,12 +731,12 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(71))
+                    outbytes(0) = 71
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
                     '색상설정 값 전송
                     If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -745,12 +745,12 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(72))
+                    outbytes(0) = 72
                     outbytes(1) = m_btRedLevel1
                     outbytes(2) = m_btGreenLevel1
                     outbytes(3) = m_btBlueLevel1
-                    outbytes(4) = CByte(Asc(Chr(13)))
-                    outbytes(5) = CByte(Asc(Chr(10)))
+                    outbytes(4) = 13
+                    outbytes(5) = 10
 
             End Select
 
@@ -782,10 +782,10 @@ Public Class clsLamp
 
                 Case "1"
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
+                    outbytes(0) = 67
                     ' The lamp letters here are L, R, G, H: lamps 1 and 2 match LightON, and lamps
                     ' 3 and 4 match UserLightON.
-                    outbytes(1) = Convert.ToByte(Chr(76))
+                    outbytes(1) = 76
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -804,13 +804,13 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                 Case "2"
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(82))
+                    outbytes(0) = 67
+                    outbytes(1) = 82
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -829,13 +829,13 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                 Case "3"
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(71))
+                    outbytes(0) = 67
+                    outbytes(1) = 71
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -854,13 +854,13 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                 Case "4"
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(72))
+                    outbytes(0) = 67
+                    outbytes(1) = 72
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -879,15 +879,15 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                 ' Four preset frames go out in the order CL, CR, CG, CH, with the last one sent
                 ' after End Select.
                 Case "ALL"
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(76))
+                    outbytes(0) = 67
+                    outbytes(1) = 76
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -906,8 +906,8 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                     '색상설정 값 전송
                     m_clientString.LedSend(outbytes)
@@ -916,8 +916,8 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(82))
+                    outbytes(0) = 67
+                    outbytes(1) = 82
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -936,8 +936,8 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                     '색상설정 값 전송
                     If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -946,8 +946,8 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(71))
+                    outbytes(0) = 67
+                    outbytes(1) = 71
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -966,8 +966,8 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
                     '색상설정 값 전송
                     If m_bLEDConn = True Then m_clientString.LedSend(outbytes)
@@ -976,8 +976,8 @@ Public Class clsLamp
 
                     LEDBoard_Init(m_strCameraIP)
 
-                    outbytes(0) = Convert.ToByte(Chr(67))
-                    outbytes(1) = Convert.ToByte(Chr(72))
+                    outbytes(0) = 67
+                    outbytes(1) = 72
                     outbytes(2) = m_btRedLevel1
                     outbytes(3) = m_btGreenLevel1
                     outbytes(4) = m_btBlueLevel1
@@ -996,8 +996,8 @@ Public Class clsLamp
                     outbytes(17) = m_btRedLevel6
                     outbytes(18) = m_btGreenLevel6
                     outbytes(19) = m_btBlueLevel6
-                    outbytes(20) = CByte(Asc(Chr(13)))
-                    outbytes(21) = CByte(Asc(Chr(10)))
+                    outbytes(20) = 13
+                    outbytes(21) = 10
 
             End Select
 
@@ -1027,15 +1027,15 @@ Public Class clsLamp
         If LEDBoard_Init(m_strCameraIP) = True Then
 
             '색상설정 값 행열에 저장
-            outbytes(0) = Convert.ToByte(Chr(75))
+            outbytes(0) = 75
             outbytes(1) = m_btRedLevel1
             outbytes(2) = m_btGreenLevel1
             outbytes(3) = m_btBlueLevel1
             outbytes(4) = m_btRedLevel2
             outbytes(5) = m_btGreenLevel2
             outbytes(6) = m_btBlueLevel2
-            outbytes(7) = CByte(Asc(Chr(13)))
-            outbytes(8) = CByte(Asc(Chr(10)))
+            outbytes(7) = 13
+            outbytes(8) = 10
 
             'G조명 색상설정 및 전송
             m_clientString.LedSend(outbytes)
@@ -1068,11 +1068,10 @@ Public Class clsLamp
                     Case "0", "1"
 
 
-                        ' The literal 76 is the same byte as CByte(Asc(Chr(76))) used elsewhere.
                         outbytes(0) = 76
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
 
                     Case "2"
@@ -1080,8 +1079,8 @@ Public Class clsLamp
 
                         outbytes(0) = 82
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                 End Select
 
@@ -1107,8 +1106,8 @@ Public Class clsLamp
                         ' "1" and "2".
                         outbytes(0) = 82
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
 
                     Case "2"
@@ -1116,8 +1115,8 @@ Public Class clsLamp
 
                         outbytes(0) = 82
                         outbytes(1) = CByte(m_strLEDColor)
-                        outbytes(2) = CByte(Asc(Chr(13)))
-                        outbytes(3) = CByte(Asc(Chr(10)))
+                        outbytes(2) = 13
+                        outbytes(3) = 10
 
                 End Select
 
