@@ -15,7 +15,7 @@ Public Class StringClient
 
     Private dIndex As Integer = 1
     Private dIP As String
-    Private dPort As String
+    Private dPort As Integer
     Private dNStream As NetworkStream
     Private client As Socket
     Private dConnected As Boolean
@@ -92,8 +92,6 @@ Public Class StringClient
     ''' and no event is raised.
     ''' </summary>
     Public Sub ByteSend(ByVal mBytes As Byte())
-        Dim mInStr As String = ""
-
         If dConnected = True Then
             dSendDataB.Add(mBytes)
             ConvertMessage(mBytes)
@@ -110,7 +108,7 @@ Public Class StringClient
         Dim iDataCount As Integer = vBytes.Length - 1
 
         For i As Integer = 0 To iDataCount Step 1
-            vString = vString + CType(Hex(vBytes(i)), String) + " "
+            vString = vString + Hex(vBytes(i)) + " "
         Next
         RaiseEvent SendOK(dIndex, vString)
     End Sub
@@ -125,7 +123,6 @@ Public Class StringClient
                 ' The flag is set before the socket connects, so a second Connect during the
                 ' attempt returns False. The catch below resets it if connecting fails.
                 dConnected = True
-                Dim hostEntry As IPHostEntry = Nothing
 
                 ' InterNetwork limits this socket to IPv4 addresses.
                 client = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
