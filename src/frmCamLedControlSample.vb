@@ -400,16 +400,16 @@ Public Class frmCamLedControlSample
 
         Try
             If ObjColorDiag.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim del As Button = DirectCast(sender, Button)
+                Dim swatch As Button = DirectCast(sender, Button)
                 ' Each channel is scaled to one digit with Math.Ceiling(value / 32), which gives 0
                 ' to 8. For example, R 255 gives 8, G 200 gives 7 (6.25 rounded up), and B 0 gives
                 ' 0, making "870". Every channel stays a single digit, so the text is always three
                 ' characters long.
-                GroupBox1.Controls.Item("txtColorMemory" & del.Tag).Text = CStr((Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.R / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.G / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.B / 32)))))
+                GroupBox1.Controls.Item("txtColorMemory" & swatch.Tag).Text = CInt(Math.Ceiling(ObjColorDiag.Color.R / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.G / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.B / 32))
                 ' This must come after the Text assignment. Setting Text fires the TextChanged
                 ' handler, which paints the quantised colour (digit times 32); this line then
                 ' restores the exact picked colour.
-                GroupBox1.Controls.Item("Button" & del.Tag).BackColor = ObjColorDiag.Color
+                GroupBox1.Controls.Item("Button" & swatch.Tag).BackColor = ObjColorDiag.Color
             End If
         Catch ex As Exception
 
@@ -568,9 +568,7 @@ Public Class frmCamLedControlSample
 
         Try
             If ObjColorDiag.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim del As Button = DirectCast(sender, Button)
-
-                txtUserColor.Text = CStr((Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.R / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.G / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.B / 32)))))
+                txtUserColor.Text = CInt(Math.Ceiling(ObjColorDiag.Color.R / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.G / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.B / 32))
                 Button7.BackColor = ObjColorDiag.Color
             End If
         Catch ex As Exception
@@ -590,9 +588,7 @@ Public Class frmCamLedControlSample
 
         Try
             If ObjColorDiag.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim del As Button = DirectCast(sender, Button)
-
-                txtUserFireColor1.Text = CStr((Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.R / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.G / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.B / 32)))))
+                txtUserFireColor1.Text = CInt(Math.Ceiling(ObjColorDiag.Color.R / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.G / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.B / 32))
                 Button8.BackColor = ObjColorDiag.Color
             End If
         Catch ex As Exception
@@ -612,9 +608,7 @@ Public Class frmCamLedControlSample
 
         Try
             If ObjColorDiag.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Dim del As Button = DirectCast(sender, Button)
-
-                txtUserFireColor2.Text = CStr((Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.R / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.G / 32)))) & (Int32.Parse(CStr(Math.Ceiling(ObjColorDiag.Color.B / 32)))))
+                txtUserFireColor2.Text = CInt(Math.Ceiling(ObjColorDiag.Color.R / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.G / 32)) & CInt(Math.Ceiling(ObjColorDiag.Color.B / 32))
                 Button9.BackColor = ObjColorDiag.Color
             End If
         Catch ex As Exception
@@ -627,32 +621,27 @@ Public Class frmCamLedControlSample
     ''' longer text leaves the swatch unchanged, with no message.
     ''' </summary>
     Private Sub txtColorMemory1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtColorMemory1.TextChanged, txtColorMemory2.TextChanged, txtColorMemory3.TextChanged, txtColorMemory4.TextChanged, txtColorMemory5.TextChanged, txtColorMemory6.TextChanged
-        Dim ObjColorDiag As New ColorDialog
-        ObjColorDiag.AnyColor = True
-        ObjColorDiag.AllowFullOpen = True
-        ObjColorDiag.SolidColorOnly = False
-
         Try
-            Dim del2 As TextBox = DirectCast(sender, TextBox)
+            Dim colorBox As TextBox = DirectCast(sender, TextBox)
             ' The body runs at most once because of the Exit While, so this acts as an If.
-            While del2.Text.Length = 3
-                If del2.Text.Length = 3 Then
+            While colorBox.Text.Length = 3
+                If colorBox.Text.Length = 3 Then
                     Dim r As Integer
                     Dim g As Integer
                     Dim b As Integer
 
                     ' Scaling and clamping follow the Shown handler: digit times 32, capped at
                     ' 255. The first digit goes to red.
-                    g = CInt((CDbl(del2.Text.Substring(0, 1)) * 32))
+                    g = CInt((CDbl(colorBox.Text.Substring(0, 1)) * 32))
                     If g >= 256 Then g = 255
-                    r = CInt((CDbl(del2.Text.Substring(1, 1)) * 32))
+                    r = CInt((CDbl(colorBox.Text.Substring(1, 1)) * 32))
                     If r >= 256 Then r = 255
-                    b = CInt((CDbl(del2.Text.Substring(2, 1)) * 32))
+                    b = CInt((CDbl(colorBox.Text.Substring(2, 1)) * 32))
                     If b >= 256 Then b = 255
                     Dim color1 As Color = Color.FromArgb(g, r, b)
                     ' The TextBox's Tag picks the swatch by name, and that swatch must sit inside
                     ' GroupBox1. Tags 1 to 6 map to Button1 to Button6.
-                    GroupBox1.Controls.Item("Button" & del2.Tag).BackColor = color1
+                    GroupBox1.Controls.Item("Button" & colorBox.Tag).BackColor = color1
                 Else
                     MsgBox("The input value is invalid. The input value is 3 digits.")
                 End If
@@ -669,29 +658,23 @@ Public Class frmCamLedControlSample
     ''' 8 and 9 map to Button7, Button8 and Button9.
     ''' </summary>
     Private Sub txtUserColor_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUserColor.TextChanged, txtUserFireColor1.TextChanged, txtUserFireColor2.TextChanged
-        Dim ObjColorDiag As New ColorDialog
-
-        ObjColorDiag.AnyColor = True
-        ObjColorDiag.AllowFullOpen = True
-        ObjColorDiag.SolidColorOnly = False
-
         Try
-            Dim del2 As TextBox = DirectCast(sender, TextBox)
-            While del2.Text.Length = 3
-                If del2.Text.Length = 3 Then
+            Dim colorBox As TextBox = DirectCast(sender, TextBox)
+            While colorBox.Text.Length = 3
+                If colorBox.Text.Length = 3 Then
                     Dim r As Integer
                     Dim g As Integer
                     Dim b As Integer
 
 
-                    g = CInt((CDbl(del2.Text.Substring(0, 1)) * 32))
+                    g = CInt((CDbl(colorBox.Text.Substring(0, 1)) * 32))
                     If g >= 256 Then g = 255
-                    r = CInt((CDbl(del2.Text.Substring(1, 1)) * 32))
+                    r = CInt((CDbl(colorBox.Text.Substring(1, 1)) * 32))
                     If r >= 256 Then r = 255
-                    b = CInt((CDbl(del2.Text.Substring(2, 1)) * 32))
+                    b = CInt((CDbl(colorBox.Text.Substring(2, 1)) * 32))
                     If b >= 256 Then b = 255
                     Dim color1 As Color = Color.FromArgb(g, r, b)
-                    GroupBox1.Controls.Item("Button" & del2.Tag).BackColor = color1
+                    GroupBox1.Controls.Item("Button" & colorBox.Tag).BackColor = color1
                 Else
                     MsgBox("The input value is invalid. The input value is 3 digits.")
                 End If
